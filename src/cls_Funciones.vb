@@ -1,0 +1,6 @@
+Namespace Bridge
+
+    Public Class cls_Funciones
+    End Class
+
+End Namespace
