@@ -161,6 +161,8 @@ Partial Class Concurso_OpcionEdit
                 Nuevo_rem_Texto = Microsoft.VisualBasic.Right(rab_Opciones.SelectedItem.Value, Microsoft.VisualBasic.Len(rab_Opciones.SelectedItem.Value) - InStr(rab_Opciones.SelectedItem.Value, "-"))
                 If txt_Puntos.Text <> "" Then
                     If IsNumeric(txt_Puntos.Text) Then
+                        obj_Remate.DelPosibleRemate(Mano, Nuevo_rem_Texto)
+                        obj_Remate.AddPosible(Mano, Texto, CInt(txt_Puntos.Text))
                     Else
                         lbl_Mensaje.Text = "Puntaje de la opcion debe ser un número"
                         lbl_Mensaje.Visible = True
