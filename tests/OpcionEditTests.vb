@@ -94,8 +94,9 @@ Public Class OpcionEditTests
         Html = New Sitio("opcionedit.aspx?mano=2&remate=7").Html
         Assert.Contains("name=""ibu_Redoblo""", Html)
         Assert.DoesNotContain("name=""ibu_Doblo""", Html)
-        ' The whole auction, after XX: neither
+        ' The whole auction, after XX: neither; W opened, so S's column is empty
         Html = New Sitio("opcionedit.aspx?mano=2").Html
+        Assert.Contains("<td></td><td>1NT</td><td>X</td><td>XX</td>", Html)
         Assert.DoesNotContain("name=""ibu_Redoblo""", Html)
         Assert.DoesNotContain("name=""ibu_Doblo""", Html)
     End Sub
