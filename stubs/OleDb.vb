@@ -22,31 +22,20 @@ Namespace System.Data.OleDb
 
     Public Class OleDbCommand
         Friend ReadOnly Sqlite As New SqliteCommand
-        Private obj_Connection As OleDbConnection
 
-        Public Property Connection() As OleDbConnection
-            Get
-                Return obj_Connection
-            End Get
+        Public WriteOnly Property Connection() As OleDbConnection
             Set(ByVal Value As OleDbConnection)
-                obj_Connection = Value
                 Sqlite.Connection = Value.Sqlite
             End Set
         End Property
 
-        Public Property CommandText() As String
-            Get
-                Return Sqlite.CommandText
-            End Get
+        Public WriteOnly Property CommandText() As String
             Set(ByVal Value As String)
                 Sqlite.CommandText = Value
             End Set
         End Property
 
-        Public Property CommandType() As CommandType
-            Get
-                Return Sqlite.CommandType
-            End Get
+        Public WriteOnly Property CommandType() As CommandType
             Set(ByVal Value As CommandType)
                 Sqlite.CommandType = Value
             End Set
