@@ -38,7 +38,7 @@
         <asp:RadioButtonList ID="rab_Opciones" runat="server" />
         <asp:Label ID="lbl_Mensaje" runat="server" ForeColor="Red" />
         <asp:Table ID="tab_Remates" runat="server" />
-        <asp:Button ID="Button1" runat="server" Text="Volver" />
+        <asp:Button ID="btn_Volver" runat="server" Text="Volver" />
     </form>
 </body>
 </html>

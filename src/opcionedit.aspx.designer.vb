@@ -226,13 +226,13 @@ Partial Public Class Concurso_OpcionEdit
     Protected WithEvents tab_Remates As Global.System.Web.UI.WebControls.Table
     
     '''<summary>
-    '''Control Button1.
+    '''Control btn_Volver.
     '''</summary>
     '''<remarks>
     '''Campo generado automáticamente.
     '''Para modificarlo, mueva la declaración del campo del archivo del diseñador al archivo de código subyacente.
     '''</remarks>
-    Protected WithEvents Button1 As Global.System.Web.UI.WebControls.Button
+    Protected WithEvents btn_Volver As Global.System.Web.UI.WebControls.Button
     
     '''<summary>
     '''Control form1.

@@ -316,7 +316,7 @@ Partial Class Concurso_OpcionEdit
 
     End Sub
 
-    Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Protected Sub btn_Volver_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Volver.Click
         Response.Redirect("rematelista.aspx")
     End Sub
 

@@ -71,7 +71,7 @@ Public Class OpcionEditTests
     <Fact>
     Public Sub Volver_lleva_a_la_lista_de_manos()
         Dim Pagina As New Sitio("opcionedit.aspx?mano=1")
-        Pagina.Clic("Button1")
+        Pagina.Clic("btn_Volver")
         Assert.Equal("rematelista.aspx", Pagina.Url)
     End Sub
 

@@ -28,7 +28,7 @@ Public Class Sitio
         For Each Campo As String In Campos
             Valores(Campo.Substring(0, Campo.IndexOf("="))) = Campo.Substring(Campo.IndexOf("=") + 1)
         Next
-        If Control = "Button1" Then
+        If Control = "btn_Volver" Then
             Valores(Control) = "Volver"
         Else
             Valores(Control & ".x") = "5"
