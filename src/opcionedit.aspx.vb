@@ -97,8 +97,7 @@ Partial Class Concurso_OpcionEdit
 
     Private Sub Leer_Remate(ByVal SeleccionNivel As Byte)
 
-        Dim Texto As String
-        Dim dst_Remate As New DataSet
+        Dim dst_Remate As DataSet
         Dim Nivel As Byte = 0       'Nivel donde debe esta el proximo remate
         Dim Palo As String = ""     'Palos que deben aparecer en el menu
         Dim Doblo As String = ""    'Palo que deben aparecer en el menu
@@ -123,7 +122,6 @@ Partial Class Concurso_OpcionEdit
                 End If
                 If dra.Item("rem_Texto") = "XX" Then Doblo = "No"
             End If
-            Texto = dra.Item("rem_Texto")
             If IsNumeric(Microsoft.VisualBasic.Left(dra.Item("rem_Texto"), 1)) Then PC = dra.Item("rem_PC")
             If dra.Item("rem_Texto") = "PASS" Then Pass = Pass + 1
         Next
