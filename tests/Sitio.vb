@@ -16,21 +16,19 @@ Public Class Sitio
     End Sub
 
     ' Posts the form back as a browser does, with the fields the person changed ("name=value");
-    ' an ImageButton is clicked as NAME.x and NAME.y
+    ' a button is sent as its name and value, an ImageButton as NAME.x and NAME.y
     Public Sub Clic(ByVal Control As String, ByVal ParamArray Campos() As String)
         Dim Valores As New Dictionary(Of String, String)
         For Each Tag As Match In Regex.Matches(Html, "<input [^>]*>")
             Dim Tipo As String = Atributo(Tag.Value, "type")
-            If Tipo = "hidden" Or Tipo = "text" Or (Tipo = "radio" And Tag.Value.Contains("checked")) Then
+            If Tipo = "hidden" Or Tipo = "text" Or (Tipo = "radio" And Tag.Value.Contains("checked")) Or (Tipo = "submit" And Atributo(Tag.Value, "name") = Control) Then
                 Valores(Atributo(Tag.Value, "name")) = Atributo(Tag.Value, "value")
             End If
         Next
         For Each Campo As String In Campos
             Valores(Campo.Substring(0, Campo.IndexOf("="))) = Campo.Substring(Campo.IndexOf("=") + 1)
         Next
-        If Control = "btn_Volver" Then
-            Valores(Control) = "Volver"
-        Else
+        If Not Valores.ContainsKey(Control) Then
             Valores(Control & ".x") = "5"
             Valores(Control & ".y") = "5"
         End If
